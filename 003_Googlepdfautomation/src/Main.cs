@@ -2,8 +2,6 @@ using System;
 using System.Activities;
 using System.Activities.Expressions;
 using System.Activities.Statements;
-using System.Activities.Validation;
-using System.Activities.XamlIntegration;
 using System.Collections.Generic;
 using System.ComponentModel;
 using System.Data;
@@ -15,23 +13,13 @@ using System.Xml;
 using UiPath.Core;
 using UiPath.Core.Activities;
 using System.Windows.Markup;
-using GlobalVariablesNamespace;
-using GlobalConstantsNamespace;
-using UiPath.UIAutomationCore.Contracts;
 using System.Resources;
 using UiPath.UIAutomationNext.Enums;
 using System.Linq.Expressions;
-using UiPath.UIAutomationNext.Models;
 using UiPath.UIAutomationNext.Activities;
-using UiPath.Shared.Activities;
-using UiPath.Platform.ObjectLibrary;
-using UiPath.Platform.SyncObjects;
 using UiPath.Excel;
 using UiPath.Excel.Activities.Business;
 using UiPath.Excel.Model;
-using UiPath.Shared.Activities.Business;
-using UiPath.UIAutomationNext.Contracts;
-using UiPath.UIAutomationNext.Models.CV;
 
 namespace Google_pdf_automation
 {
