@@ -52,9 +52,9 @@ public class RunProcessTests : IDisposable
         foreach (string name in new[] { "Alice", "Bob" })
         {
             using var pdf = PdfDocument.Open(Path.Combine(Reports, name + ".pdf"));
-            string text = string.Join("\n", pdf.GetPages().SelectMany(page => page.GetWords()).Select(word => word.Text));
+            string text = string.Join(" ", pdf.GetPages().SelectMany(page => page.GetWords()).Select(word => word.Text));
             Assert.Contains(name, text);
-            Assert.Contains(searchText.Split(' ')[0], text);
+            Assert.Contains(searchText, text);
         }
     }
 
