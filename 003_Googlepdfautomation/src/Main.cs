@@ -165,14 +165,14 @@ namespace Google_pdf_automation
         /// </summary>
         private System.Activities.Activity GetImplementation()
         {
-            // A fresh copy is made on each build. Otherwise a second call to GetImplementation
-            // would re-add the same idRef-bearing nodes' keys and throw. The copy also keeps
-            // constructor-time entries out of reach of later Add calls.
+            // A fresh copy is made on each build, so the dictionary holds only this tree's nodes
+            // and not those of an earlier build. The copy also keeps constructor-time entries out
+            // of reach of later Add calls.
             this.IdRefDictionary = new System.Collections.Generic.Dictionary<object, string>(this.ConstructorIdRefDictionary);
             // The root sequence holds only the Excel process scope, so nothing runs before Excel
-            // is started or after it is released. Every idRef string passed to Init in this tree
-            // must be unique, because Init adds each node to a dictionary and Dictionary.Add
-            // throws on a duplicate key. Give any copied activity a new idRef.
+            // is started or after it is released. Init keys the dictionary by node, so
+            // Dictionary.Add throws only when the same node is passed twice, not on a repeated
+            // idRef string.
             return (System.Activities.Statements.Sequence)this.Init(new System.Activities.Statements.Sequence
             {
                 DisplayName = "Main Sequence",
