@@ -1,7 +1,7 @@
 Imports ClosedXML.Excel
 
 ''' <summary>
-''' J3: the runtime's expression queries, asked of Main_Expressions as the workflow runtime asks them.
+''' The runtime's expression queries, asked of Main_Expressions as the workflow runtime asks them.
 ''' </summary>
 Public Class MainExpressionsTests
 

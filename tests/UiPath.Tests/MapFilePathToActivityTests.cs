@@ -3,7 +3,7 @@ using Xunit;
 
 public class MapFilePathToActivityTests
 {
-    // J2: Main.xaml maps to a new Main; any other path, or null, to null.
+    // Main.xaml maps to a new Main; any other path, or null, to null.
     [Fact]
     public void MainXamlMapsToANewMainAndNothingElseMaps()
     {

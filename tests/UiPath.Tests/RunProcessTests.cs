@@ -7,7 +7,7 @@ using UglyToad.PdfPig;
 using UiPath;
 using Xunit;
 
-// J1: the process as the start joins it, in a process folder of its own whose C: drive is that folder.
+// The process as the start joins it, in a process folder of its own whose C: drive is that folder.
 public class RunProcessTests : IDisposable
 {
     private readonly string folder = Directory.CreateTempSubdirectory().FullName;
